@@ -158,7 +158,7 @@ Class MainWindow
         SpeedSlider.Maximum = 1000
         SpeedText3.Text = FormatNumber(SpeedSlider.Value, 0) & Speed3Symbol
         SpeedText1.Text = FormatNumber(SpeedSlider.Value / 1.609344, 1) & Speed1Symbol
-        SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.1852, 1) & speed2Symbol
+        SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.852, 1) & speed2Symbol
     End Sub
 
     Private Sub RadioSpeed2_Checked(sender As Object, e As System.Windows.RoutedEventArgs) Handles RadioSpeed2.Checked
@@ -180,7 +180,7 @@ Class MainWindow
         SpeedSlider.Minimum = 0
         SpeedSlider.Maximum = 1000
         SpeedText3.Text = FormatNumber(SpeedSlider.Value, 0) & Speed3Symbol
-        SpeedText1.Text = FormatNumber(SpeedSlider.Value * 1.1852, 1) & Speed1Symbol
+        SpeedText1.Text = FormatNumber(SpeedSlider.Value * 1.852, 1) & Speed1Symbol
         SpeedText2.Text = FormatNumber(SpeedSlider.Value * 1.15077945, 1) & speed2Symbol
     End Sub
 
@@ -188,12 +188,12 @@ Class MainWindow
         SpeedText3.Text = FormatNumber(SpeedSlider.Value, 0) & Speed3Symbol
         If RadioSpeed1.IsChecked = True Then
             SpeedText1.Text = FormatNumber(SpeedSlider.Value / 1.609344, 1) & Speed1Symbol
-            SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.1852, 1) & speed2Symbol
+            SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.852, 1) & speed2Symbol
         ElseIf RadioSpeed2.IsChecked = True Then
             SpeedText1.Text = FormatNumber(SpeedSlider.Value * 1.609344, 1) & Speed1Symbol
             SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.15077945, 1) & speed2Symbol
         ElseIf RadioSpeed3.IsChecked = True Then
-            SpeedText1.Text = FormatNumber(SpeedSlider.Value * 1.1852, 1) & Speed1Symbol
+            SpeedText1.Text = FormatNumber(SpeedSlider.Value * 1.852, 1) & Speed1Symbol
             SpeedText2.Text = FormatNumber(SpeedSlider.Value * 1.15077945, 1) & speed2Symbol
         End If
     End Sub
