@@ -11,7 +11,7 @@ Class MainWindow
     ''' </summary>
     Dim Temp1Symbol, Temp2Symbol, Temp3Symbol As String
     Dim Weight1Symbol, Weight2Symbol, Weight3Symbol As String
-    Dim Speed1Symbol, speed2Symbol, Speed3Symbol As String
+    Dim Speed1Symbol, Speed2Symbol, Speed3Symbol As String
     Dim Length1Symbol, Length2Symbol, Length3Symbol As String
     Dim Length21Symbol, Length22Symbol, Length23Symbol As String
 
@@ -152,49 +152,49 @@ Class MainWindow
 
     Private Sub RadioSpeed1_Checked(sender As Object, e As System.Windows.RoutedEventArgs) Handles RadioSpeed1.Checked
         Speed1Symbol = " Mph"
-        speed2Symbol = " Kn"
+        Speed2Symbol = " Kn"
         Speed3Symbol = " Kph"
         SpeedSlider.Minimum = 0
         SpeedSlider.Maximum = 1000
         SpeedText3.Text = FormatNumber(SpeedSlider.Value, 0) & Speed3Symbol
         SpeedText1.Text = FormatNumber(SpeedSlider.Value / 1.609344, 1) & Speed1Symbol
-        SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.852, 1) & speed2Symbol
+        SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.852, 1) & Speed2Symbol
     End Sub
 
     Private Sub RadioSpeed2_Checked(sender As Object, e As System.Windows.RoutedEventArgs) Handles RadioSpeed2.Checked
         Speed1Symbol = " Kph"
-        speed2Symbol = " Kn"
+        Speed2Symbol = " Kn"
         Speed3Symbol = " Mph"
         SpeedSlider.Minimum = 0
         SpeedSlider.Maximum = 1000
         SpeedText3.Text = FormatNumber(SpeedSlider.Value, 0) & Speed3Symbol
         ' 1.609344 km per mile and 1.15077945 miles per knot. 100 mph gives 160.9 Kph and 86.9 Kn.
         SpeedText1.Text = FormatNumber(SpeedSlider.Value * 1.609344, 1) & Speed1Symbol
-        SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.15077945, 1) & speed2Symbol
+        SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.15077945, 1) & Speed2Symbol
     End Sub
 
     Private Sub RadioSpeed3_Checked(sender As Object, e As System.Windows.RoutedEventArgs) Handles RadioSpeed3.Checked
         Speed1Symbol = " Kph"
-        speed2Symbol = " Mph"
+        Speed2Symbol = " Mph"
         Speed3Symbol = " Kn"
         SpeedSlider.Minimum = 0
         SpeedSlider.Maximum = 1000
         SpeedText3.Text = FormatNumber(SpeedSlider.Value, 0) & Speed3Symbol
         SpeedText1.Text = FormatNumber(SpeedSlider.Value * 1.852, 1) & Speed1Symbol
-        SpeedText2.Text = FormatNumber(SpeedSlider.Value * 1.15077945, 1) & speed2Symbol
+        SpeedText2.Text = FormatNumber(SpeedSlider.Value * 1.15077945, 1) & Speed2Symbol
     End Sub
 
     Sub SpeedSlider_ValueChanged(ByVal sender As Object, ByVal e As System.Windows.RoutedPropertyChangedEventArgs(Of Double)) Handles SpeedSlider.ValueChanged
         SpeedText3.Text = FormatNumber(SpeedSlider.Value, 0) & Speed3Symbol
         If RadioSpeed1.IsChecked = True Then
             SpeedText1.Text = FormatNumber(SpeedSlider.Value / 1.609344, 1) & Speed1Symbol
-            SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.852, 1) & speed2Symbol
+            SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.852, 1) & Speed2Symbol
         ElseIf RadioSpeed2.IsChecked = True Then
             SpeedText1.Text = FormatNumber(SpeedSlider.Value * 1.609344, 1) & Speed1Symbol
-            SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.15077945, 1) & speed2Symbol
+            SpeedText2.Text = FormatNumber(SpeedSlider.Value / 1.15077945, 1) & Speed2Symbol
         ElseIf RadioSpeed3.IsChecked = True Then
             SpeedText1.Text = FormatNumber(SpeedSlider.Value * 1.852, 1) & Speed1Symbol
-            SpeedText2.Text = FormatNumber(SpeedSlider.Value * 1.15077945, 1) & speed2Symbol
+            SpeedText2.Text = FormatNumber(SpeedSlider.Value * 1.15077945, 1) & Speed2Symbol
         End If
     End Sub
 
